@@ -706,6 +706,7 @@ JumpSubItIsHomeTeamRow:
                         If sNewDBPath.Trim <> "" And IO.File.Exists(sNewDBPath) Then
 
                             Dim bTransmitRes As Boolean = ReadDB_JSON_XmitUDP(sNewDBPath)
+                            If _conn IsNot Nothing Then CloseDB()
                             If bTransmitRes Then
                                 ' The transmit time moves only when all six messages went out.
                                 ' After any failure, the 30 second condition stays true and every

@@ -54,12 +54,26 @@ Public Class frmMainTests
         Assert.True(shown.Wait(15000))
     End Sub
 
+    Private Sub PutDatabase(ByVal sFixture As String)
+        File.WriteAllBytes(_watchedDB, File.ReadAllBytes(Path.Combine("fixtures", sFixture)))
+    End Sub
+
+    Private Function ReceiveMessages(ByVal iCount As Integer) As List(Of Newtonsoft.Json.Linq.JObject)
+        Dim messages As New List(Of Newtonsoft.Json.Linq.JObject)
+        Dim remote As IPEndPoint = Nothing
+        For i As Integer = 1 To iCount
+            messages.Add(Newtonsoft.Json.Linq.JObject.Parse(Text.Encoding.ASCII.GetString(_receiver.Receive(remote))))
+        Next
+        Return messages
+    End Function
+
     Private Function OnUI(Of T)(ByVal f As Func(Of T)) As T
         Return CType(_form.Invoke(f), T)
     End Function
 
     ''' <summary>
-    ''' Waits for the condition on the UI thread.
+    ''' Waits for the condition on the UI thread; a transmit cycle runs there whole, so every
+    ''' datagram of a cycle has gone out once the condition can be read.
     ''' </summary>
     Private Sub WaitOnUI(ByVal condition As Func(Of Boolean))
         Dim deadline As DateTime = Now.AddSeconds(15)
@@ -68,6 +82,10 @@ Public Class frmMainTests
             Thread.Sleep(200)
         End While
     End Sub
+
+    Private Function LogCount(ByVal sText As String) As Integer
+        Return _form.lstLOGs.Items.Cast(Of String).Count(Function(s) s.EndsWith("> " & sText))
+    End Function
 
     <Fact>
     Public Sub SettingsDialogSavesSettingsAndStartsPolling()
@@ -104,5 +122,43 @@ Public Class frmMainTests
         Assert.Equal("Stopped False", OnUI(Function() _form.lblTimerState.Text & " " & _form.tmrFileWatcher.Enabled))
         _form.Invoke(Sub() _form.btnTimerCntrl.PerformClick())
         Assert.Equal("Running True", OnUI(Function() _form.lblTimerState.Text & " " & _form.tmrFileWatcher.Enabled))
+    End Sub
+
+    <Fact>
+    Public Sub CycleSendsSixMessagesAndFillsGrids()
+        PutDatabase("game1.mdb")
+        StartProgram()
+        Dim messages As List(Of Newtonsoft.Json.Linq.JObject) = ReceiveMessages(6)
+        Assert.Equal({"GIP", "LABELS", "HOME", "HOMELINEUP", "GUEST", "GUESTLINEUP"}, messages.Select(Function(m) m("msgType").ToString))
+        Assert.Equal({"3", "T", "Kim Ortega", "0.312", "70"}, {"sumS_INNING", "sumS_TOPORBOTTOM", "noB_NAME", "noB_AVG", "sumP_TOTAL"}.Select(Function(k) messages(0)(k).ToString))
+        Assert.Equal({"1", "R", "E"}, {"noSCORELABEL1", "noSCORELABEL10", "noSCORELABEL12"}.Select(Function(k) messages(1)(k).ToString))
+        Assert.Equal({"HG", "Otters", "2", "", "3"}, {"noID", "fstNICKNAME", "noSCORE3", "noSCORE4", "noSCORETOTAL"}.Select(Function(k) messages(2)(k).ToString))
+        Assert.Equal({"11", "Otters Player1", "CF", "19", "DH"}, {"no_BATTING_LINEUP_NUMBER_1", "no_BATTING_LINEUP_NAME_1", "no_BATTING_LINEUP_POSITION_1", "no_BATTING_LINEUP_NUMBER_9", "no_BATTING_LINEUP_POSITION_9"}.Select(Function(k) messages(3)(k).ToString))
+        Assert.Equal({"VG", "Herons"}, {"noID", "fstNICKNAME"}.Select(Function(k) messages(4)(k).ToString))
+        Assert.Equal("Herons Player2", messages(5)("no_BATTING_LINEUP_NAME_2").ToString)
+
+        Assert.Equal("Kim Ortega Herons", OnUI(Function() _form.gdvGIP.Rows(0).Cells("noB_NAME").Value.ToString & " " &
+                                                         _form.gdvTEAMS.Rows(1).Cells("fstNICKNAME").Value.ToString))
+    End Sub
+
+    <Fact>
+    Public Sub TeamRowsFollowTheirIdAndCyclesStopAtTheFirstGap()
+        ' Guest row first: HOME still comes from the "HG" row and GUEST from the "VG" row.
+        PutDatabase("game2.mdb")
+        StartProgram()
+        Dim messages As List(Of Newtonsoft.Json.Linq.JObject) = ReceiveMessages(6)
+        Assert.Equal({"HOME HG Otters", "GUEST VG Herons"}, {messages(2), messages(4)}.Select(Function(m) m("msgType").ToString & " " & m("noID").ToString & " " & m("fstNICKNAME").ToString))
+        Assert.Equal({"HOMELINEUP Otters Player1", "GUESTLINEUP Herons Player1"}, {messages(3), messages(5)}.Select(Function(m) m("msgType").ToString & " " & m("no_BATTING_LINEUP_NAME_1").ToString))
+
+        ' A new file with no "HG" row: GIP and LABELS go out, then the cycle ends and, like the
+        ' full one, closes its connection.
+        PutDatabase("noteamid.mdb")
+        Assert.Equal({"GIP", "LABELS"}, ReceiveMessages(2).Select(Function(m) m("msgType").ToString))
+        Assert.Equal("0 2", OnUI(Function() _receiver.Available & " " & LogCount("DB Connection Closed")))
+
+        ' A file that is not a database: nothing is sent.
+        File.WriteAllText(_watchedDB, "not a database")
+        WaitOnUI(Function() LogCount("DB Connection Failed") > 0)
+        Assert.Equal(0, _receiver.Available)
     End Sub
 End Class
