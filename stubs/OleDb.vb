@@ -66,7 +66,6 @@ Namespace Global.System.Data.OleDb
         ''' </summary>
         Public Function Fill(ByVal dataTable As DataTable) As Integer
             Dim sTable As String = _selectText.Substring(_selectText.LastIndexOf(" ") + 1)
-            Dim iRows As Integer = 0
             Using parser As New FileIO.TextFieldParser(New IO.StringReader(_conn.RunMdbTool("mdb-export", sTable)))
                 parser.SetDelimiters(",")
                 parser.HasFieldsEnclosedInQuotes = True
@@ -75,10 +74,9 @@ Namespace Global.System.Data.OleDb
                 Next
                 While Not parser.EndOfData
                     dataTable.Rows.Add(parser.ReadFields())
-                    iRows += 1
                 End While
             End Using
-            Return iRows
+            Return dataTable.Rows.Count
         End Function
     End Class
 End Namespace
