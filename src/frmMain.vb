@@ -619,18 +619,21 @@ JumpSubItIsHomeTeamRow:
         ' With no target address or a port of 0, the message is dropped without a log entry.
         If _mySettings.TargetIPAddress.Trim <> "" And _mySettings.TargetPort > 0 Then
             Dim netSocketUDP As New System.Net.Sockets.UdpClient
-            ' A new UdpClient is created, connected and closed for every message; Connect only
-            ' sets the default remote endpoint for Send.
-            netSocketUDP.Connect(_mySettings.TargetIPAddress.Trim, _mySettings.TargetPort)
-            ' ASCII encoding turns any non-ASCII character in names or labels into "?".
-            Dim rawcodes() As Byte = System.Text.Encoding.ASCII.GetBytes(sJSON)
-            ' This is only a log warning; the datagram is still sent at any length.
-            If rawcodes.Length >= 1400 Then
-                Add2Log("[WARNING] SendUDP-> CMD Length exceeds MTU")
-            End If
-            Dim sentcount As Integer = netSocketUDP.Send(rawcodes, rawcodes.Length)
-            Add2Log("CMD:" + rawcodes.Length.ToString + " - UDP Sent " + sentcount.ToString)
-            netSocketUDP.Close()
+            Try
+                ' A new UdpClient is created, connected and closed for every message; Connect only
+                ' sets the default remote endpoint for Send.
+                netSocketUDP.Connect(_mySettings.TargetIPAddress.Trim, _mySettings.TargetPort)
+                ' ASCII encoding turns any non-ASCII character in names or labels into "?".
+                Dim rawcodes() As Byte = System.Text.Encoding.ASCII.GetBytes(sJSON)
+                ' This is only a log warning; the datagram is still sent at any length.
+                If rawcodes.Length >= 1400 Then
+                    Add2Log("[WARNING] SendUDP-> CMD Length exceeds MTU")
+                End If
+                Dim sentcount As Integer = netSocketUDP.Send(rawcodes, rawcodes.Length)
+                Add2Log("CMD:" + rawcodes.Length.ToString + " - UDP Sent " + sentcount.ToString)
+            Finally
+                netSocketUDP.Close()
+            End Try
 
         End If
         ' This pause runs on the UI thread after every call, even when nothing was sent. A full
@@ -705,7 +708,13 @@ JumpSubItIsHomeTeamRow:
 
                         If sNewDBPath.Trim <> "" And IO.File.Exists(sNewDBPath) Then
 
-                            Dim bTransmitRes As Boolean = ReadDB_JSON_XmitUDP(sNewDBPath)
+                            Dim bTransmitRes As Boolean = False
+                            Try
+                                bTransmitRes = ReadDB_JSON_XmitUDP(sNewDBPath)
+                            Catch ex As Exception
+                                Add2Log("ReadDB_JSON_XmitUDP> Send Failed")
+                                Add2Log("ER" & ex.Message)
+                            End Try
                             If _conn IsNot Nothing Then CloseDB()
                             If bTransmitRes Then
                                 ' The transmit time moves only when all six messages went out.

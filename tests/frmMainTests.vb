@@ -28,8 +28,8 @@ Public Class frmMainTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         If _form IsNot Nothing Then
-            _form.Invoke(Sub() _form.Close())
-            _ui.Join()
+            _form.BeginInvoke(Sub() _form.Close())
+            _ui.Join(15000)
         End If
         _receiver.Close()
         Directory.Delete(_dataHome, True)
@@ -50,6 +50,7 @@ Public Class frmMainTests
                              Application.Run(_form)
                          End Sub)
         _ui.SetApartmentState(ApartmentState.STA)
+        _ui.IsBackground = True
         _ui.Start()
         Assert.True(shown.Wait(15000))
     End Sub
@@ -67,8 +68,13 @@ Public Class frmMainTests
         Return messages
     End Function
 
+    ''' <summary>
+    ''' Fails, instead of waiting for ever, when the UI thread has stopped.
+    ''' </summary>
     Private Function OnUI(Of T)(ByVal f As Func(Of T)) As T
-        Return CType(_form.Invoke(f), T)
+        Dim result As IAsyncResult = _form.BeginInvoke(f)
+        Assert.True(result.AsyncWaitHandle.WaitOne(15000))
+        Return CType(_form.EndInvoke(result), T)
     End Function
 
     ''' <summary>
@@ -139,6 +145,15 @@ Public Class frmMainTests
 
         Assert.Equal("Kim Ortega Herons", OnUI(Function() _form.gdvGIP.Rows(0).Cells("noB_NAME").Value.ToString & " " &
                                                          _form.gdvTEAMS.Rows(1).Cells("fstNICKNAME").Value.ToString))
+
+        ' A send that fails, here to a port out of range, ends the cycle in the log, and polling
+        ' goes on: the next change of the file goes out once the port is right again.
+        _form.Invoke(Sub() _form._mySettings.TargetPort = 70000)
+        PutDatabase("game2.mdb")
+        WaitOnUI(Function() LogCount("ReadDB_JSON_XmitUDP> Send Failed") > 0)
+        _form.Invoke(Sub() _form._mySettings.TargetPort = CType(_receiver.Client.LocalEndPoint, IPEndPoint).Port)
+        PutDatabase("game1.mdb")
+        Assert.Equal("GIP", ReceiveMessages(6)(0)("msgType").ToString)
     End Sub
 
     <Fact>
