@@ -105,7 +105,7 @@ Partial Class diaSettings
         Me.ofd_OpenDB.AutoUpgradeEnabled = False
         Me.ofd_OpenDB.FileName = "OpenFileDialog1"
         Me.ofd_OpenDB.Filter = "AccessDB Files|*.mdb"
-        Me.ofd_OpenDB.InitialDirectory = """C:\"""
+        Me.ofd_OpenDB.InitialDirectory = "C:\"
         Me.ofd_OpenDB.RestoreDirectory = True
         Me.ofd_OpenDB.ShowHelp = True
         '

@@ -28,9 +28,6 @@ Public Class diaSettings
         Dim dr As DialogResult = Me.ofd_OpenDB.ShowDialog(Me)
         If dr = Windows.Forms.DialogResult.OK Or dr = Windows.Forms.DialogResult.Yes Then
             Me.txtDBPath.Text = ofd_OpenDB.FileName
-        Else
-            ' Cancelling the file browser clears the path box instead of keeping the earlier text.
-            Me.txtDBPath.Text = ""
         End If
 
     End Sub

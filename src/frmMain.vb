@@ -63,7 +63,7 @@ Public Class frmMain
     ''' only when reading or deserializing fails. _mySettings is replaced only by a non-null result.
     ''' </summary>
     Public Function ReadGlobProgramSettings() As Boolean
-        Dim fs As StreamReader
+        Dim fs As StreamReader = Nothing
         Dim xmlS As XmlSerializer
         Dim myTmpSettings As New clsSettings
         ' The same folder also receives the database copy.
@@ -88,6 +88,7 @@ Public Class frmMain
                 fs.Close()               'and close the filestream
 
             Catch ex As Exception
+                If fs IsNot Nothing Then fs.Close()
                 bErrors = True
             End Try
             If bErrors Then
@@ -686,12 +687,12 @@ JumpSubItIsHomeTeamRow:
             Dim tmpFInfo As New System.IO.FileInfo(_mySettings.DatabasePath)
             If Not tmpFInfo Is Nothing Then
 
-                Dim iSeconds As Integer = -1
+                Dim iSeconds As Long = -1
                 Dim dtNow1 As DateTime = Now
-                ' Only the time of day of each value is compared, so the result is a count of
-                ' seconds. For example, a last transmit at 14:00:10 and a tick at 14:00:45 give
-                ' 35, which is over 30 and forces a resend.
-                iSeconds = CInt(dtNow1.TimeOfDay.TotalSeconds - dtLastTransmit.TimeOfDay.TotalSeconds)
+                ' Date and time are compared, so a last transmit before midnight still counts. For
+                ' example, a last transmit at 23:59:50 and a tick at 00:00:25 give 35, which is over
+                ' 30 and forces a resend.
+                iSeconds = CLng((dtNow1 - dtLastTransmit).TotalSeconds)
                 ' Resend when the source file has a new write time, or when more than 30 seconds
                 ' have passed since the last complete transmit. With the 3000 ms timer interval,
                 ' this check runs about every 3 seconds.
