@@ -156,7 +156,6 @@ Public Class frmMain
         Dim sJSONResult As String = ""
         If ConnectDB(sTmpDBPath) Then
 
-            Dim bPopulateResult As Boolean = False
             If Populate_GIP() Then
                 Build_GIP_JSON(sJSONResult)
                 If sJSONResult.Trim <> "" Then
@@ -595,9 +594,6 @@ JumpSubItIsHomeTeamRow:
                     myLineUpJSON.no_BATTING_LINEUP_NUMBER_9 = gdvTEAMS.Rows(iTeamHomeTeamIndex).Cells("no_BATTING_LINEUP_NUMBER_9").FormattedValue.ToString
                     myLineUpJSON.no_BATTING_LINEUP_NAME_9 = gdvTEAMS.Rows(iTeamHomeTeamIndex).Cells("no_BATTING_LINEUP_NAME_9").FormattedValue.ToString
                     myLineUpJSON.no_BATTING_LINEUP_POSITION_9 = gdvTEAMS.Rows(iTeamHomeTeamIndex).Cells("no_BATTING_LINEUP_POSITION_9").FormattedValue.ToString
-                    myLineUpJSON.no_BATTING_LINEUP_NUMBER_2 = gdvTEAMS.Rows(iTeamHomeTeamIndex).Cells("no_BATTING_LINEUP_NUMBER_2").FormattedValue.ToString
-                    myLineUpJSON.no_BATTING_LINEUP_NAME_2 = gdvTEAMS.Rows(iTeamHomeTeamIndex).Cells("no_BATTING_LINEUP_NAME_2").FormattedValue.ToString
-                    myLineUpJSON.no_BATTING_LINEUP_POSITION_2 = gdvTEAMS.Rows(iTeamHomeTeamIndex).Cells("no_BATTING_LINEUP_POSITION_2").FormattedValue.ToString
 
                 Catch ex As Exception
                     bError = True
@@ -688,11 +684,10 @@ JumpSubItIsHomeTeamRow:
             If Not tmpFInfo Is Nothing Then
 
                 Dim iSeconds As Long = -1
-                Dim dtNow1 As DateTime = Now
                 ' Date and time are compared, so a last transmit before midnight still counts. For
                 ' example, a last transmit at 23:59:50 and a tick at 00:00:25 give 35, which is over
                 ' 30 and forces a resend.
-                iSeconds = CLng((dtNow1 - dtLastTransmit).TotalSeconds)
+                iSeconds = CLng((dtNow - dtLastTransmit).TotalSeconds)
                 ' Resend when the source file has a new write time, or when more than 30 seconds
                 ' have passed since the last complete transmit. With the 3000 ms timer interval,
                 ' this check runs about every 3 seconds.
