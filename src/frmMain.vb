@@ -7,7 +7,6 @@ Public Class frmMain
     'mdb to udp 
     Public _mySettings As New clsSettings
     Private _conn As OleDbConnection
-    Dim fswWatcher As IO.FileSystemWatcher
     ''' <summary>
     ''' Holds the source file's write time from the last successful copy. It starts at the default
     ''' value, so the first tick copies and sends.
@@ -37,7 +36,7 @@ Public Class frmMain
     ''' Settings are read once the form is first displayed, so the prompt boxes appear over a
     ''' visible window.
     ''' </summary>
-    Private Sub Form1_Shown(sender As Object, e As System.EventArgs) Handles MyBase.Shown
+    Private Sub frmMain_Shown(sender As Object, e As System.EventArgs) Handles MyBase.Shown
         ReadSettingsAndInitialize()
     End Sub
 
@@ -46,7 +45,7 @@ Public Class frmMain
 
             ' All three settings must be present; a port of 0 counts as unset.
             If _mySettings.DatabasePath <> "" And _mySettings.TargetIPAddress <> "" And _mySettings.TargetPort > 0 Then
-                AssignFSW()
+                StartFileWatcherTimer()
             Else
                 MsgBox("Please configure settings", vbOKOnly + MsgBoxStyle.Information, "No Settings Saved")
             End If
@@ -664,7 +663,7 @@ JumpSubItIsHomeTeamRow:
 
     End Sub
 
-    Private Sub AssignFSW()
+    Private Sub StartFileWatcherTimer()
         ' Polling by timer is the only change detection; this enables the tick that compares write
         ' times.
         tmrFileWatcher.Enabled = True
@@ -739,17 +738,17 @@ JumpSubItIsHomeTeamRow:
             ' which is the same path the timer passes in.
             Dim tmpFInfo As New System.IO.FileInfo(_mySettings.DatabasePath)
             If Not tmpFInfo Is Nothing Then
-                Dim strSettingsFile As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) + "\ObraVia\DaktoUDP"
-                If Not (Directory.Exists(strSettingsFile)) Then  'Check whether directory existing...
-                    Directory.CreateDirectory(strSettingsFile)
+                Dim strCopyFile As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) + "\ObraVia\DaktoUDP"
+                If Not (Directory.Exists(strCopyFile)) Then  'Check whether directory existing...
+                    Directory.CreateDirectory(strCopyFile)
                 End If
                 ' The copy keeps the source file name and goes into the same folder as the
                 ' settings file. Overwrite is on, so each cycle replaces the previous copy.
-                strSettingsFile = strSettingsFile & "\" & tmpFInfo.Name
+                strCopyFile = strCopyFile & "\" & tmpFInfo.Name
 
                 Dim bError As Boolean = False
                 Try
-                    My.Computer.FileSystem.CopyFile(sSRC_Input, strSettingsFile, True)
+                    My.Computer.FileSystem.CopyFile(sSRC_Input, strCopyFile, True)
                 Catch ex As Exception
                     If Not (ex Is Nothing) Then
                         Add2Log(ex.Message)
@@ -759,7 +758,7 @@ JumpSubItIsHomeTeamRow:
 
                 If Not bError Then
                     Add2Log("CopyMDBToTMPDirectory> Success")
-                    sDST_Output = strSettingsFile
+                    sDST_Output = strCopyFile
                     Return True
                 Else
                     Add2Log("CopyMDBToTMPDirectory> SRC File could not be copied to DST")
