@@ -25,8 +25,8 @@ Partial Class diaSettings
         Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel()
         Me.OK_Button = New System.Windows.Forms.Button()
         Me.Cancel_Button = New System.Windows.Forms.Button()
-        Me.GroupBox1 = New System.Windows.Forms.GroupBox()
-        Me.Button1 = New System.Windows.Forms.Button()
+        Me.gbxDatabase = New System.Windows.Forms.GroupBox()
+        Me.btnBrowseDB = New System.Windows.Forms.Button()
         Me.txtDBPath = New System.Windows.Forms.TextBox()
         Me.ofd_OpenDB = New System.Windows.Forms.OpenFileDialog()
         Me.gbxNetwork = New System.Windows.Forms.GroupBox()
@@ -35,7 +35,7 @@ Partial Class diaSettings
         Me.lblTargetIP = New System.Windows.Forms.Label()
         Me.lblTargetPort = New System.Windows.Forms.Label()
         Me.TableLayoutPanel1.SuspendLayout()
-        Me.GroupBox1.SuspendLayout()
+        Me.gbxDatabase.SuspendLayout()
         Me.gbxNetwork.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -73,25 +73,25 @@ Partial Class diaSettings
         Me.Cancel_Button.TabIndex = 1
         Me.Cancel_Button.Text = "Cancel"
         '
-        'GroupBox1
+        'gbxDatabase
         '
-        Me.GroupBox1.Controls.Add(Me.Button1)
-        Me.GroupBox1.Controls.Add(Me.txtDBPath)
-        Me.GroupBox1.Location = New System.Drawing.Point(3, 3)
-        Me.GroupBox1.Name = "GroupBox1"
-        Me.GroupBox1.Size = New System.Drawing.Size(526, 57)
-        Me.GroupBox1.TabIndex = 1
-        Me.GroupBox1.TabStop = False
-        Me.GroupBox1.Text = "Path to Daktronics Summary Database (.MBD)"
+        Me.gbxDatabase.Controls.Add(Me.btnBrowseDB)
+        Me.gbxDatabase.Controls.Add(Me.txtDBPath)
+        Me.gbxDatabase.Location = New System.Drawing.Point(3, 3)
+        Me.gbxDatabase.Name = "gbxDatabase"
+        Me.gbxDatabase.Size = New System.Drawing.Size(526, 57)
+        Me.gbxDatabase.TabIndex = 1
+        Me.gbxDatabase.TabStop = False
+        Me.gbxDatabase.Text = "Path to Daktronics Summary Database (.MBD)"
         '
-        'Button1
+        'btnBrowseDB
         '
-        Me.Button1.Location = New System.Drawing.Point(463, 19)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(48, 20)
-        Me.Button1.TabIndex = 1
-        Me.Button1.Text = "..."
-        Me.Button1.UseVisualStyleBackColor = True
+        Me.btnBrowseDB.Location = New System.Drawing.Point(463, 19)
+        Me.btnBrowseDB.Name = "btnBrowseDB"
+        Me.btnBrowseDB.Size = New System.Drawing.Size(48, 20)
+        Me.btnBrowseDB.TabIndex = 1
+        Me.btnBrowseDB.Text = "..."
+        Me.btnBrowseDB.UseVisualStyleBackColor = True
         '
         'txtDBPath
         '
@@ -162,7 +162,7 @@ Partial Class diaSettings
         Me.CancelButton = Me.Cancel_Button
         Me.ClientSize = New System.Drawing.Size(565, 206)
         Me.Controls.Add(Me.gbxNetwork)
-        Me.Controls.Add(Me.GroupBox1)
+        Me.Controls.Add(Me.gbxDatabase)
         Me.Controls.Add(Me.TableLayoutPanel1)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.MaximizeBox = False
@@ -172,8 +172,8 @@ Partial Class diaSettings
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "Settings"
         Me.TableLayoutPanel1.ResumeLayout(False)
-        Me.GroupBox1.ResumeLayout(False)
-        Me.GroupBox1.PerformLayout()
+        Me.gbxDatabase.ResumeLayout(False)
+        Me.gbxDatabase.PerformLayout()
         Me.gbxNetwork.ResumeLayout(False)
         Me.gbxNetwork.PerformLayout()
         Me.ResumeLayout(False)
@@ -182,8 +182,8 @@ Partial Class diaSettings
     Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents OK_Button As System.Windows.Forms.Button
     Friend WithEvents Cancel_Button As System.Windows.Forms.Button
-    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
-    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents gbxDatabase As System.Windows.Forms.GroupBox
+    Friend WithEvents btnBrowseDB As System.Windows.Forms.Button
     Friend WithEvents txtDBPath As System.Windows.Forms.TextBox
     Friend WithEvents ofd_OpenDB As System.Windows.Forms.OpenFileDialog
     Friend WithEvents gbxNetwork As System.Windows.Forms.GroupBox
