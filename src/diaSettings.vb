@@ -24,7 +24,7 @@ Public Class diaSettings
     End Sub
 
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowseDB.Click
+    Private Sub btnBrowseDB_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowseDB.Click
         Dim dr As DialogResult = Me.ofd_OpenDB.ShowDialog(Me)
         If dr = Windows.Forms.DialogResult.OK Or dr = Windows.Forms.DialogResult.Yes Then
             Me.txtDBPath.Text = ofd_OpenDB.FileName
